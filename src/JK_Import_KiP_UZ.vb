@@ -202,7 +202,7 @@ Public Class JK_Import_KiP_UZ
                      End If
                      Dim umowy As CDNBase.ClientCollectionClass = pracownik_Element.Umowy
                      For Each umowa As CDNPrac.UmowaClass In umowy
-                        If Year(umowa.Okres.Od) >= ComboBox_Rok.Text And ComboBox_Rok.Text <= Year(umowa.Okres.Do) And Month(umowa.Okres.Od) >= ComboBox_Miesiac.Text And ComboBox_Miesiac.Text <= Month(umowa.Okres.Do) Then
+                        If Year(umowa.Okres.Od) <= ComboBox_Rok.Text And ComboBox_Rok.Text <= Year(umowa.Okres.Do) And Month(umowa.Okres.Od) <= ComboBox_Miesiac.Text And ComboBox_Miesiac.Text <= Month(umowa.Okres.Do) Then
                            If CheckBox_Wynagrodzenie.Checked = True Then
                               ' An empty cell becomes an empty string, which CDbl rejects, so the
                               ' row ends in the catch. The dot-to-comma swap only parses correctly

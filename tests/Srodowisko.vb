@@ -6,6 +6,7 @@
 ''' driven through its buttons while a timer answers the windows they open.
 ''' </summary>
 Public MustInherit Class Srodowisko
+    Implements IDisposable
     Private Shared Gotowe As Boolean
     Protected Komunikaty As New List(Of String)
     Protected Okno As JK_Import_KiP_UZ
@@ -32,6 +33,11 @@ Public MustInherit Class Srodowisko
         If Status() IsNot Nothing Then Status.Opis.Clear()
         Okno = New JK_Import_KiP_UZ
         Okno.Show()
+        Application.DoEvents()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Okno.Dispose()
     End Sub
 
     Public Shared Function Wykonaj(baza As String, sql As String, ParamArray wartosci() As Object) As DataTable
@@ -49,6 +55,32 @@ Public MustInherit Class Srodowisko
     Protected Function Status() As JK_Form_Status
         Return Application.OpenForms.OfType(Of JK_Form_Status).FirstOrDefault
     End Function
+
+    Protected Sub Ustaw(ParamArray ustawienia() As String)
+        For i = 0 To ustawienia.Length - 1 Step 2
+            JK_Rejestry.Rejestr_Zapisz(ustawienia(i), ustawienia(i + 1))
+        Next
+    End Sub
+
+    ' Ticks the boxes or chooses the radio buttons named.
+    Protected Sub Zaznacz(ParamArray nazwy() As String)
+        For Each nazwa In nazwy
+            Kontrolka(nazwa).Checked = True
+        Next
+    End Sub
+
+    ' Each contract of the test company as id:gross:next payment:payroll list:time rows.
+    Protected Function Umowy() As String()
+        Return Wykonaj("jk_test_firma_a", "SELECT umw_umwid || ':' || umw_brutto || ':' || umw_kwotanastwyp || ':' || coalesce(ddf_symbol, '') || ':' || coalesce((SELECT string_agg(to_char(ucz_czas, 'YYYY-MM-DD HH24:MI') || '/' || ucz_miesiac || '/' || ucz_rok, ',') FROM cdn.umowyczas WHERE ucz_umwid = umw_umwid), '') FROM cdn.umowy LEFT JOIN cdn.defdokum ON ddf_ddfid = umw_ddfid ORDER BY umw_umwid").Rows.Cast(Of DataRow).Select(Function(w) w(0).ToString).ToArray
+    End Function
+
+    ' Loads the sheet and imports it for May 2026.
+    Protected Sub Importuj(arkusz As Integer)
+        Wczytaj(arkusz)
+        Kontrolka("ComboBox_Miesiac").Text = "05"
+        Kontrolka("ComboBox_Rok").Text = "2026"
+        Kliknij(Okno.Button_Zapisz)
+    End Sub
 
     Protected Function Kontrolka(nazwa As String) As Object
         Return Okno.Controls.Find(nazwa, True)(0)
@@ -80,9 +112,9 @@ Public MustInherit Class Srodowisko
     End Sub
 
     ' Picks the fixture workbook, chooses the sheet and loads it.
-    Protected Sub Wczytaj(arkusz As String)
+    Protected Sub Wczytaj(arkusz As Integer)
         Kliknij(Kontrolka("Button_Plik"), IO.Path.GetFullPath("Dane.xlsx"))
-        Kontrolka("ComboBox_Arkusz").Text = arkusz
+        Kontrolka("ComboBox_Arkusz").SelectedIndex = arkusz
         Kliknij(Kontrolka("Button_WczytajArkusz"))
     End Sub
 End Class

@@ -57,10 +57,11 @@ Namespace JK_Bibliotekax_4
         End Sub
 
         Public Sub Dodaj(_Opis As String)
-            Opis.SelectionStart = Opis.TextLength
-            Opis.SelectionColor = If(_Opis.StartsWith("#C"), Color.Red, Color.Black)
-            Opis.AppendText(If(_Opis.StartsWith("#C"), _Opis.Substring(2), _Opis) & vbNewLine)
             Show()
+            Dim poczatek As Integer = Opis.TextLength
+            Opis.AppendText(If(_Opis.StartsWith("#C"), _Opis.Substring(2), _Opis) & vbNewLine)
+            Opis.Select(poczatek, Opis.TextLength - poczatek)
+            Opis.SelectionColor = If(_Opis.StartsWith("#C"), Color.Red, Color.Black)
         End Sub
     End Class
 
