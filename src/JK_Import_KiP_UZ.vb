@@ -24,6 +24,7 @@ Public Class JK_Import_KiP_UZ
    Private Sub Button_Plik_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Plik.Click
       DataGridView1.DataSource = Nothing
       Button_Zapisz.Enabled = False
+      If excelConnection IsNot Nothing Then excelConnection.Close()
       Dim wybor_pliku As DialogResult = OpenFileDialog1.ShowDialog()
       If wybor_pliku = System.Windows.Forms.DialogResult.OK Then
          ' HDR=YES takes the first sheet row as column names, and IMEX=1 reads mixed-type columns
@@ -232,7 +233,7 @@ Public Class JK_Import_KiP_UZ
                                        ' example, "114:30" becomes 114 h plus 30 min, which is
                                        ' 1900-01-03 18:30. Without a minutes part, 0 minutes are
                                        ' added.
-                                       .Czas = CDate("1899-12-30").AddHours(czas_pracy.Split(_separator_czasu_pracy)(0)).AddMinutes(IIf(czas_pracy.Split(_separator_czasu_pracy).Length > 1, czas_pracy.Split(_separator_czasu_pracy)(1), 0))
+                                       .Czas = CDate("1899-12-30").AddHours(czas_pracy.Split(_separator_czasu_pracy)(0)).AddMinutes(If(czas_pracy.Split(_separator_czasu_pracy).Length > 1, czas_pracy.Split(_separator_czasu_pracy)(1), 0))
                                     Else
                                        ' In decimal form, "114,50" is 114.5 hours.
                                        .Czas = CDate("1899-12-30").AddHours(CDbl(czas_pracy.Replace(".", ",")))
@@ -308,7 +309,7 @@ Public Class JK_Import_KiP_UZ
         Wyczysc_Dane()
         Button_Zapisz.Enabled = False
     End Sub
-    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Wynagrodzenie.CheckedChanged
+    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Wynagrodzenie.CheckedChanged, CheckBox_Lista.CheckedChanged
         Wyczysc_Dane()
         Button_Zapisz.Enabled = False
     End Sub

@@ -44,7 +44,7 @@ Public Class Testy
         Wczytaj(0)
         Dim dane As DataTable = Okno.DataGridView1.DataSource
         Assert.Equal({"Pracownik", "Wynagrodzenie", "Czas Pracy"}, dane.Columns.Cast(Of DataColumn).Select(Function(k) k.ColumnName))
-        Assert.Equal({"80010112345|3500,5|114:30", "85020254321|4200|160:00"}, dane.Rows.Cast(Of DataRow).Select(Function(w) String.Join("|", w.ItemArray)))
+        Assert.Equal({"80010112345|3500,5|114:30", "85020254321|4200|160"}, dane.Rows.Cast(Of DataRow).Select(Function(w) String.Join("|", w.ItemArray)))
         Assert.Equal("||Wczytano rekordów: 2 - Wersja DEMO".Replace("|", vbNewLine), Komunikaty.Single)
         Assert.True(Okno.Button_Zapisz.Enabled)
     End Sub

@@ -19,6 +19,10 @@ Namespace Global.System.Data.OleDb
             arkusze = Wczytaj(plik)
         End Sub
 
+        Public Sub Close()
+            arkusze = Nothing
+        End Sub
+
         ' Each sheet as TABLE_NAME "Name$", in workbook order.
         Public Function GetOleDbSchemaTable(schema As Guid, restrictions As Object()) As DataTable
             If arkusze Is Nothing Then Throw New InvalidOperationException("Połączenie nie jest otwarte.")
