@@ -65,7 +65,7 @@ Public Class JK_Import_KiP_UZ
 
 
                 dt = New DataTable
-                Dim path As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & OpenFileDialog1.FileName & ";Extended Properties='Excel 12.0;IMEX=1;HDR=YES';"
+                Dim polaczenie As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & OpenFileDialog1.FileName & ";Extended Properties='Excel 12.0;IMEX=1;HDR=YES';"
                 ' The aliases Pracownik, Wynagrodzenie, [Czas Pracy] and [Lista Płac] are the
                 ' names Button_Zapisz_Click reads. Renaming one here breaks the import. Column
                 ' names from the settings go inside brackets, so a name containing "]" ends the
@@ -92,7 +92,7 @@ Public Class JK_Import_KiP_UZ
                 ' The sheet name and the range are joined with nothing between them. For example,
                 ' sheet Arkusz1$ with the default range becomes [Arkusz1$A1:Z1000].
                 Dim zapytanie As String = "SELECT " & kolumny & " FROM  [" & ComboBox_Arkusz.Text.Trim & JK_Rejestry.Rejestr_Odczytaj("Zakres danych z nagłówkami przy imporcie wg kolumn", False).ToString.Trim & "] "
-                Dim adapter As New OleDb.OleDbDataAdapter(zapytanie, path)
+                Dim adapter As New OleDb.OleDbDataAdapter(zapytanie, polaczenie)
                 dt = New DataTable
                 adapter.Fill(dt)
                 '------------------------------------------------------------
@@ -169,8 +169,8 @@ Public Class JK_Import_KiP_UZ
                ' option text registered in New.
                Dim Wartosc_umowy As Boolean = JK_Rejestry.Rejestr_Odczytaj("Kwotę wynagrodzenia BRUTTO ustawiać jako", False).ToString.Trim = "Wartość umowy"
                Dim _separator_czasu_pracy As String = IIf(JK_Rejestry.Rejestr_Odczytaj("Format zapisu czasu przepracowanego", False).ToString.Trim = "114:30", ":", ",")
-               Dim _importowac_zerowe_dodatki As Boolean = JK_Rejestry.Rejestr_Odczytaj("Czy importować zerowe wynagrodzenia", False).ToString.Trim.ToUpper = "TAK"
-               Dim _importowac_zeroweczestracy As Boolean = JK_Rejestry.Rejestr_Odczytaj("Czy importować zerowy czas pracy", False).ToString.Trim.ToUpper = "TAK"
+               Dim _importowac_zerowe_wynagrodzenia As Boolean = JK_Rejestry.Rejestr_Odczytaj("Czy importować zerowe wynagrodzenia", False).ToString.Trim.ToUpper = "TAK"
+               Dim _importowac_zerowy_czas_pracy As Boolean = JK_Rejestry.Rejestr_Odczytaj("Czy importować zerowy czas pracy", False).ToString.Trim.ToUpper = "TAK"
                ' DoEvents runs once per row so the window stays responsive during a long import.
                For Each row As System.Data.DataRow In dt.Rows
                   JK_Redukuj_Pamiec()
@@ -208,7 +208,7 @@ Public Class JK_Import_KiP_UZ
                               ' An empty cell becomes an empty string, which CDbl rejects, so the
                               ' row ends in the catch. The dot-to-comma swap only parses correctly
                               ' when the current culture uses a comma as the decimal separator.
-                              If _importowac_zerowe_dodatki = True Or (_importowac_zerowe_dodatki = False And CDbl(CStr("" & row.Item("Wynagrodzenie")).ToString.Trim.Replace(".", ",")) <> 0) Then
+                              If _importowac_zerowe_wynagrodzenia = True Or (_importowac_zerowe_wynagrodzenia = False And CDbl(CStr("" & row.Item("Wynagrodzenie")).ToString.Trim.Replace(".", ",")) <> 0) Then
                                  If Wartosc_umowy = True Then
                                     ' The setting decides whether the amount goes to the contract
                                     ' value or to the next payment. Policz then recalculates the
@@ -223,7 +223,7 @@ Public Class JK_Import_KiP_UZ
                            If CheckBox_CzasPracy.Checked = True Then
                               ' For the zero check only, "114:30" is read as 114,30. Any non-zero
                               ' hours or minutes count as non-zero.
-                              If _importowac_zeroweczestracy = True Or (_importowac_zeroweczestracy = False And CDbl(CStr("" & row.Item("Czas Pracy")).ToString.Trim.Replace(".", ",").Replace(":", ",")) <> 0) Then
+                              If _importowac_zerowy_czas_pracy = True Or (_importowac_zerowy_czas_pracy = False And CDbl(CStr("" & row.Item("Czas Pracy")).ToString.Trim.Replace(".", ",").Replace(":", ",")) <> 0) Then
                                  Dim z As CDNBase.ClientCollectionClass = umowa.Zestawienie
                                  Dim nowy_czas As CDNPrac.UmowaZestCzasClass = z.AddNew
                                  Dim czas_pracy As String = CStr("" & row.Item("Czas Pracy")).ToString.Trim
@@ -305,11 +305,11 @@ Public Class JK_Import_KiP_UZ
     ''' Changing what is imported makes the loaded table stale, because its columns were chosen by
     ''' these boxes. Import stays off until the data is read again.
     ''' </summary>
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_CzasPracy.CheckedChanged
+    Private Sub CheckBox_CzasPracy_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_CzasPracy.CheckedChanged
         Wyczysc_Dane()
         Button_Zapisz.Enabled = False
     End Sub
-    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Wynagrodzenie.CheckedChanged, CheckBox_Lista.CheckedChanged
+    Private Sub CheckBox_Wynagrodzenie_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Wynagrodzenie.CheckedChanged, CheckBox_Lista.CheckedChanged
         Wyczysc_Dane()
         Button_Zapisz.Enabled = False
     End Sub
