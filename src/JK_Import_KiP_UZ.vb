@@ -40,7 +40,7 @@ Public Class JK_Import_KiP_UZ
       End If
 
       If Button_WczytajArkusz.Enabled = True Then
-         Dim TablesData As New DataTable
+         Dim TablesData As DataTable
          ' Pobranie danych o tabelach i widokach plików Excel
          TablesData = excelConnection.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"})
          ' Sheet names come from the file's table schema, so the list holds only what the workbook
@@ -164,7 +164,7 @@ Public Class JK_Import_KiP_UZ
       If _Czy_Wersja_Demo = False Then
          If (JK_CDN_Logowanie_OPT("KB;PK", ComboBox_Bazy_Wielofirmowosc, New CDNBase.Application, JK_OPT_Login, False, Nothing, False) = True) Then
             Try
-               Dim session As CDNBase.AdoSession = New CDNBase.AdoSession
+               Dim session As CDNBase.AdoSession
                ' The settings are read once, before the loop. Each is compared with the exact
                ' option text registered in New.
                Dim Wartosc_umowy As Boolean = JK_Rejestry.Rejestr_Odczytaj("Kwotę wynagrodzenia BRUTTO ustawiać jako", False).ToString.Trim = "Wartość umowy"
@@ -208,14 +208,14 @@ Public Class JK_Import_KiP_UZ
                               ' An empty cell becomes an empty string, which CDbl rejects, so the
                               ' row ends in the catch. The dot-to-comma swap only parses correctly
                               ' when the current culture uses a comma as the decimal separator.
-                              If _importowac_zerowe_wynagrodzenia = True Or (_importowac_zerowe_wynagrodzenia = False And CDbl(CStr("" & row.Item("Wynagrodzenie")).ToString.Trim.Replace(".", ",")) <> 0) Then
+                              If _importowac_zerowe_wynagrodzenia = True Or (_importowac_zerowe_wynagrodzenia = False And CDbl(("" & row.Item("Wynagrodzenie")).Trim.Replace(".", ",")) <> 0) Then
                                  If Wartosc_umowy = True Then
                                     ' The setting decides whether the amount goes to the contract
                                     ' value or to the next payment. Policz then recalculates the
                                     ' contract.
-                                    umowa.Brutto = CDbl(CStr("" & row.Item("Wynagrodzenie")).ToString.Trim.Replace(".", ","))
+                                    umowa.Brutto = CDbl(("" & row.Item("Wynagrodzenie")).Trim.Replace(".", ","))
                                  Else
-                                    umowa.KwotaNastWyp = CDbl(CStr("" & row.Item("Wynagrodzenie")).ToString.Trim.Replace(".", ","))
+                                    umowa.KwotaNastWyp = CDbl(("" & row.Item("Wynagrodzenie")).Trim.Replace(".", ","))
                                  End If
                                  umowa.Policz()
                               End If
@@ -223,10 +223,9 @@ Public Class JK_Import_KiP_UZ
                            If CheckBox_CzasPracy.Checked = True Then
                               ' For the zero check only, "114:30" is read as 114,30. Any non-zero
                               ' hours or minutes count as non-zero.
-                              If _importowac_zerowy_czas_pracy = True Or (_importowac_zerowy_czas_pracy = False And CDbl(CStr("" & row.Item("Czas Pracy")).ToString.Trim.Replace(".", ",").Replace(":", ",")) <> 0) Then
-                                 Dim z As CDNBase.ClientCollectionClass = umowa.Zestawienie
-                                 Dim nowy_czas As CDNPrac.UmowaZestCzasClass = z.AddNew
-                                 Dim czas_pracy As String = CStr("" & row.Item("Czas Pracy")).ToString.Trim
+                              If _importowac_zerowy_czas_pracy = True Or (_importowac_zerowy_czas_pracy = False And CDbl(("" & row.Item("Czas Pracy")).Trim.Replace(".", ",").Replace(":", ",")) <> 0) Then
+                                 Dim nowy_czas As CDNPrac.UmowaZestCzasClass = umowa.Zestawienie.AddNew
+                                 Dim czas_pracy As String = ("" & row.Item("Czas Pracy")).Trim
                                  With nowy_czas
                                     If _separator_czasu_pracy = ":" Then
                                        ' The hours are stored as an offset from 1899-12-30. For
@@ -246,10 +245,10 @@ Public Class JK_Import_KiP_UZ
                               End If
                            End If
                            If CheckBox_Lista.Checked = True Then
-                              If CStr("" & row.Item("Lista Płac")).ToString.Trim <> "" Then
+                              If ("" & row.Item("Lista Płac")).Trim <> "" Then
                                  ' The payroll list is looked up by its symbol, with quotes
                                  ' doubled. The code sets it only when the cell is not blank.
-                                 Dim _listaplac As Object = session.CreateObject("CDN.DefinicjeDokumentow").Item(" (DDf_Klasa = 600) AND (DDf_Symbol = '" & CStr("" & row.Item("Lista Płac")).ToString.Trim.Replace("'", "''") & "') ")
+                                 Dim _listaplac As Object = session.CreateObject("CDN.DefinicjeDokumentow").Item(" (DDf_Klasa = 600) AND (DDf_Symbol = '" & ("" & row.Item("Lista Płac")).Trim.Replace("'", "''") & "') ")
                                  umowa.ListaPlacSymbol = _listaplac
                               End If
                            End If
@@ -267,7 +266,6 @@ Public Class JK_Import_KiP_UZ
 
                Next
             Catch ex As Exception
-               Dim nr As Object = 0
                Form_Status_Dodaj_Opis("#CBlad! => " & ex.Message, False, "", False, False)
             End Try
             Wylogowanie(Nothing, False)
